@@ -431,10 +431,10 @@ Partial Public Class Form1
         If select_item = -1 Then Exit Sub
 
         Team.SelectedIndex = select_item
-        ' Inserting before the selected entry shifts the selection to select_item + 1, so the
+        ' Inserting before the selected entry moves the old mark to select_item + 1, so the
         ' RemoveAt drops the old mark. The new mark is left at select_item.
         Team.Items.Insert(select_item, TeamMark)
-        Team.Items.RemoveAt(Team.SelectedIndex)
+        Team.Items.RemoveAt(select_item + 1)
         memberlist_m_update()
         ' The rebuild clears the list, so the member's selection is put back.
         MemberList_m.SelectedIndex = select_item

@@ -1,0 +1,107 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test bodies on one UI thread with a message loop, where the forms' default instances
+''' live, and answers the modal message boxes and dialogs that the code opens.
+''' </summary>
+Public Module Ui
+    Private Host As Control
+    Private ReadOnly Ready As New ManualResetEvent(False)
+    ''' <summary>Title and text of every modal form that Answer closed, in order.</summary>
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub Run(ByVal body As Action)
+        If Host Is Nothing Then
+            Dim t As New Thread(Sub()
+                                    Host = New Control()
+                                    Host.CreateControl()
+                                    Ready.Set()
+                                    Application.Run()
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            Ready.WaitOne()
+        End If
+        Dim err As Exception = Nothing
+        Dim done = Host.BeginInvoke(New MethodInvoker(Sub()
+                                                          Try
+                                                              body()
+                                                          Catch ex As Exception
+                                                              err = ex
+                                                          End Try
+                                                      End Sub))
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the UI did not return; an unanswered dialog?")
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ''' <summary>
+    ''' Fresh program state in a new empty working folder: the forms are disposed so the next use
+    ''' makes new default instances, and the main window is shown as at start.
+    ''' </summary>
+    Public Function Start(Optional ByVal folder As String = Nothing) As String
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            f.Dispose()
+        Next
+        My.Forms.Form1 = Nothing
+        My.Forms.オプション = Nothing
+        My.Forms.ファイル名変更 = Nothing
+        Seen.Clear()
+        If folder Is Nothing Then
+            folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
+            IO.Directory.CreateDirectory(folder)
+        End If
+        Environment.CurrentDirectory = folder
+        Form1.Show()
+        Application.DoEvents()
+        Return folder
+    End Function
+
+    ''' <summary>
+    ''' Runs act; each modal form that opens meanwhile is recorded in Seen (title, then its
+    ''' labels' text) and closed with the next of the given results (OK when they run out).
+    ''' </summary>
+    Public Sub Answer(ByVal act As Action, ByVal ParamArray results() As DialogResult)
+        Dim queue As New Queue(Of DialogResult)(results)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                                       If f.Modal AndAlso f.Visible AndAlso Not Handled.Contains(f) Then
+                                           Handled.Add(f)
+                                           Seen.Add(f.Text & "|" & String.Join("|", AllText(f).Where(Function(t) t <> f.Text)))
+                                           f.DialogResult = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        Handled.Clear()
+        timer.Start()
+        Try
+            act()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+    End Sub
+    Private ReadOnly Handled As New HashSet(Of Form)
+
+    Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
+        If TypeOf c Is Form Then
+            For Each fi In c.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly)
+                If fi.FieldType Is GetType(String) AndAlso fi.GetValue(c) IsNot Nothing Then Yield CStr(fi.GetValue(c))
+            Next
+        End If
+        For Each child As Control In c.Controls
+            If TypeOf child Is Label Then Yield child.Text
+            For Each s In AllText(child)
+                Yield s
+            Next
+        Next
+    End Function
+
+    Public Function Items(ByVal list As ListBox) As String()
+        Return list.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray()
+    End Function
+End Module

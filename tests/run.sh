@@ -1,0 +1,19 @@
+#!/bin/bash
+# The one command: builds every project and runs every test (see README.md).
+cd "$(dirname "$0")/.." || exit 1
+export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts/fonts.conf"
+log=$(mktemp)
+rc=0
+dotnet build src/App.vbproj -v q -nologo || exit 1
+dotnet build tests/App.Tests/App.Tests.vbproj -v q -nologo || exit 1
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" \
+  tests/App.Tests/bin/Debug/net48/App.Tests.dll 2>&1 | tee -a "$log"
+[ "${PIPESTATUS[0]}" = 0 ] || rc=1
+passed=0 failed=0
+while read -r total failures errors; do
+  passed=$((passed + total - failures - errors)); failed=$((failed + failures + errors))
+done < <(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \3 \2/p' "$log")
+[ "$passed" -gt 0 ] || rc=1
+echo "tests: $passed passed, $failed failed"
+exit $rc
