@@ -864,6 +864,9 @@ Public Class オプション
         ファイル名変更.TextBox1.Text = History_List.SelectedItem
 
         ファイル名変更.ShowDialog()
+        ' Where the platform does not reactivate this form when the dialog closes (Mono), the
+        ' rename runs here; elsewhere Form2_Actived has already run it and cleared the flag.
+        Form2_Actived(Me, EventArgs.Empty)
 
     End Sub
 

@@ -20,7 +20,7 @@ Public Class ファイル名変更
         Close()
     End Sub
 
-    Private Sub ファイル名変更_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ファイル名変更_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If DialogResult <> DialogResult.OK Then
             オプション.TextBox_File_Rename.Text = Old_Name
         End If

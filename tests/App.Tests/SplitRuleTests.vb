@@ -88,8 +88,7 @@ Public Class SplitRuleTests
     <Fact>
     Public Sub Bench_entry_cannot_come_back_past_the_member_limit()
         Ui.Run(Sub()
-                   Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
-                   IO.Directory.CreateDirectory(folder)
+                   Dim folder = Ui.NewFolder()
                    IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "True", "[MEMBER_MAX]", "2"})
                    Ui.Start(folder)
                    Members(2)

@@ -17,8 +17,7 @@ Public Class MainWindowTests
                    Assert.Equal(オプション.ColorDialog2.Color, Form1.ListBox2.BackColor)
                    Assert.Equal("10", Form1.MEMBER_MAX_TMP.Text)
 
-                   Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
-                   IO.Directory.CreateDirectory(folder)
+                   Dim folder = Ui.NewFolder()
                    IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "False", "[MEMBER_MAX]", "12"})
                    Ui.Start(folder)
                    Assert.Equal("12", Form1.MEMBER_MAX_TMP.Text)
@@ -29,8 +28,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub A2_Register_refuses_empty_duplicate_and_past_the_limit()
         Ui.Run(Sub()
-                   Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
-                   IO.Directory.CreateDirectory(folder)
+                   Dim folder = Ui.NewFolder()
                    IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "True", "[MEMBER_MAX]", "2"})
                    Ui.Start(folder)
                    Register("")

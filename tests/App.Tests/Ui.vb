@@ -33,13 +33,20 @@ Public Module Ui
                                                               err = ex
                                                           End Try
                                                       End Sub))
-        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the UI did not return; an unanswered dialog?")
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(CDbl(If(Environment.GetEnvironmentVariable("UI_TIMEOUT"), "120")))) Then Throw New TimeoutException("the UI did not return; an unanswered dialog?")
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
+    Public Function NewFolder() As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
     ''' <summary>
-    ''' Fresh program state in a new empty working folder: the forms are disposed so the next use
-    ''' makes new default instances, and the main window is shown as at start.
+    ''' Fresh program state in a working folder (a new empty one by default): the forms are
+    ''' disposed so the next use makes new default instances, and the main window is shown as at
+    ''' start.
     ''' </summary>
     Public Function Start(Optional ByVal folder As String = Nothing) As String
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
@@ -49,10 +56,7 @@ Public Module Ui
         My.Forms.オプション = Nothing
         My.Forms.ファイル名変更 = Nothing
         Seen.Clear()
-        If folder Is Nothing Then
-            folder = IO.Path.Combine(IO.Path.GetTempPath(), "apptest_" & Guid.NewGuid().ToString("N"))
-            IO.Directory.CreateDirectory(folder)
-        End If
+        If folder Is Nothing Then folder = NewFolder()
         Environment.CurrentDirectory = folder
         Form1.Show()
         Application.DoEvents()
@@ -60,23 +64,38 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Runs act; each modal form that opens meanwhile is recorded in Seen (title, then its
-    ''' labels' text) and closed with the next of the given results (OK when they run out).
+    ''' Runs act; each modal form that opens meanwhile is recorded in Seen (title, then its text)
+    ''' and answered with the next response: a DialogResult that closes it, or an Action(Of Form)
+    ''' that works it as a user would (OK when the responses run out).
     ''' </summary>
-    Public Sub Answer(ByVal act As Action, ByVal ParamArray results() As DialogResult)
-        Dim queue As New Queue(Of DialogResult)(results)
+    Public Sub Answer(ByVal act As Action, ByVal ParamArray responses() As Object)
+        Dim queue As New Queue(Of Object)(responses)
+        Dim before As New HashSet(Of Form)(Working)
+        Dim err As Exception = Nothing
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                                       If f.Modal AndAlso f.Visible AndAlso Not Handled.Contains(f) Then
-                                           Handled.Add(f)
+                                       If f.Modal AndAlso f.Visible AndAlso Not before.Contains(f) Then
+                                           before.Add(f)
                                            Seen.Add(f.Text & "|" & String.Join("|", AllText(f).Where(Function(t) t <> f.Text)))
-                                           f.DialogResult = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
+                                           Dim r = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
+                                           If TypeOf r Is DialogResult Then
+                                               f.DialogResult = CType(r, DialogResult)
+                                               Exit For
+                                           End If
+                                           Working.Add(f)
+                                           Try
+                                               CType(r, Action(Of Form))(f)
+                                           Catch ex As Exception
+                                               err = ex
+                                           Finally
+                                               Working.Remove(f)
+                                           End Try
+                                           If f.Visible Then f.Close()
                                            Exit For
                                        End If
                                    Next
                                End Sub
-        Handled.Clear()
         timer.Start()
         Try
             act()
@@ -84,9 +103,18 @@ Public Module Ui
             timer.Stop()
             timer.Dispose()
         End Try
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
-    Private ReadOnly Handled As New HashSet(Of Form)
 
+    ''' <summary>The modal forms that a response is working in now.</summary>
+    Private ReadOnly Working As New HashSet(Of Form)
+
+    ''' <summary>A mouse click on a control that has no PerformClick.</summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The text a modal form shows: its labels, or the message that a message box keeps.</summary>
     Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
         If TypeOf c Is Form Then
             For Each fi In c.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly)
@@ -97,6 +125,20 @@ Public Module Ui
             If TypeOf child Is Label Then Yield child.Text
             For Each s In AllText(child)
                 Yield s
+            Next
+        Next
+    End Function
+
+    ''' <summary>Presses the button of a dialog whose text is the given one (the platform's own dialogs).</summary>
+    Public Sub Press(ByVal dialog As Form, ByVal text As String)
+        Descendants(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
+    Public Iterator Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each d In Descendants(child)
+                Yield d
             Next
         Next
     End Function
