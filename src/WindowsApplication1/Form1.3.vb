@@ -93,13 +93,12 @@ Partial Public Class Form1
         Me.MemberList_m.BeginUpdate()
         Me.NameBox.BeginUpdate()
 
-        ' Returns -1 when NameBox has no exact match, and only then is the name registered.
-        find_member = NameBox.FindStringExact(NameBox.Text, find_member)
+        ' Returns -1 when NameBox has no exact match: the new name then joins the NameBox list.
+        find_member = NameBox.FindStringExact(NameBox.Text)
 
-        If find_member <> -1 Then
-
-        Else
-            MemberList_s.Items.Add(NameBox.Text)
+        MemberList_s.Items.Add(NameBox.Text)
+        If find_member = -1 Then
+            NameBox.Items.Add(NameBox.Text)
         End If
 
         NameBox.Text = ""

@@ -254,6 +254,8 @@ Partial Public Class Form1
         idx = Me.MemberList_m.SelectedIndex
         If idx <> System.Windows.Forms.ListBox.NoMatches Then
             Me.MemberList_s.Items.RemoveAt(idx)
+            Me.Team.Items.RemoveAt(idx)
+            Me.Team.Items.Add("○")
         End If
         idx = Me.MemberList_bench.SelectedIndex
         If idx <> System.Windows.Forms.ListBox.NoMatches Then

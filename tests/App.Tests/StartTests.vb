@@ -159,3 +159,51 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 End Class
+
+''' <summary>Registration from the お名前 list, and deletion keeping the marks in step.</summary>
+Public Class NameListTests
+    <Fact>
+    Public Sub A_name_picked_from_the_list_is_registered()
+        Ui.Run(Sub()
+                   Ui.Start()
+                   Form1.NameBox.Items.AddRange({"鈴木", "山田"})
+                   Form1.NameBox.SelectedItem = "山田"
+                   Form1.Member_Add.PerformClick()
+                   Assert.Equal({"○：山田"}, Ui.Items(Form1.MemberList_m))
+                   Assert.Equal(2, Form1.NameBox.Items.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_typed_name_joins_the_list_and_the_next_history_save()
+        Ui.Run(Sub()
+                   Ui.Start()
+                   IO.Directory.CreateDirectory("History")
+                   Form1.NameBox.Text = "新人"
+                   Form1.Member_Add.PerformClick()
+                   Assert.Equal({"新人"}, Form1.NameBox.Items.Cast(Of String).ToArray())
+                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
+                                                                                               オプション.TabControl1.SelectedTab = オプション.TabPage2
+                                                                                               Ui.Answer(Sub() オプション.Button_SAVE.PerformClick())
+                                                                                               オプション.Button_CANCEL.PerformClick()
+                                                                                           End Sub))
+                   Dim lines = IO.File.ReadAllLines("History/History_" & Date.Now.ToString("yyyyMMdd") & ".txt", Text.Encoding.GetEncoding("shift_jis"))
+                   Assert.Equal({"[MEMBER]", "新人", "[TEAM]"}, lines.Take(3).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_a_marked_member_leaves_the_next_one_unmarked()
+        Ui.Run(Sub()
+                   Ui.Start()
+                   For Each n In {"A", "B"}
+                       Form1.NameBox.Text = n
+                       Form1.Member_Add.PerformClick()
+                   Next
+                   Form1.MemberList_m.SelectedIndex = 0
+                   Form1.Button5.PerformClick()
+                   Form1.Delete.PerformClick()
+                   Assert.Equal({"○：B"}, Ui.Items(Form1.MemberList_m))
+               End Sub)
+    End Sub
+End Class
