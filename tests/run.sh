@@ -4,7 +4,9 @@ cd "$(dirname "$0")/.." || exit 1
 export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts/fonts.conf"
 log=$(mktemp)
 rc=0
-dotnet build src/App.vbproj -v q -nologo || exit 1
+for project in src/App.vbproj stubs/UpdateServer stubs/Updater; do
+  dotnet build "$project" -v q -nologo || exit 1
+done
 dotnet build tests/App.Tests/App.Tests.vbproj -v q -nologo || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" \

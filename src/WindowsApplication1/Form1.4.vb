@@ -293,7 +293,8 @@ Partial Public Class Form1
             MsgBox("アップデートは不要です。", MsgBoxStyle.OkOnly, "最新のバージョンです。")
         Else
             If MsgBox(VERSION & " → " & Version_web & vbLf & "アップデートしますか？", MsgBoxStyle.OkCancel, "新しいバージョンがあります。") = MsgBoxResult.Ok Then
-                Shell("./update.exe", AppWinStyle.MinimizedFocus)
+                ' Mono's Shell finds the program only by its full path.
+                Shell(Path.GetFullPath("./update.exe"), AppWinStyle.MinimizedFocus)
                 Close()
             End If
         End If
