@@ -4,7 +4,7 @@ cd "$(dirname "$0")/.." || exit 1
 export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts/fonts.conf"
 log=$(mktemp)
 rc=0
-for project in src/App.vbproj stubs/UpdateServer stubs/Updater; do
+for project in src/App.vbproj src/KaleidoscopeDrawing stubs/UpdateServer stubs/Updater; do
   dotnet build "$project" -v q -nologo || exit 1
 done
 dotnet build tests/App.Tests/App.Tests.vbproj -v q -nologo || exit 1

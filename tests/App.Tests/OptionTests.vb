@@ -118,13 +118,13 @@ Public Class OptionTests
     End Sub
 
     ''' <summary>Clicks the colour dialog's base colour cell of the given colour.</summary>
-    Private Shared Sub PickColour(ByVal dialog As Form, ByVal wanted As Color)
+    Friend Shared Sub PickColour(ByVal dialog As Form, ByVal wanted As Color)
         Ui.Click(Ui.Descendants(dialog).First(Function(c) c.GetType().Name = "SmallColorControl" AndAlso
             CType(c.GetType().GetProperty("InternalColor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(c), Color).ToArgb() = wanted.ToArgb()))
     End Sub
 
     ''' <summary>Types a full path into a file dialog's name box and presses its open button.</summary>
-    Private Shared Sub ChooseFile(ByVal dialog As Form, ByVal path As String)
+    Friend Shared Sub ChooseFile(ByVal dialog As Form, ByVal path As String)
         Dim box = Ui.Descendants(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         box.Text = path
         CType(dialog.AcceptButton, Button).PerformClick()
