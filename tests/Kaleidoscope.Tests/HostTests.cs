@@ -154,7 +154,7 @@ public class HostTests : IDisposable
         Assert.Equal(PatternCatalog.Get(2).Name + "    ·    " + FieldCatalog.Names[(int)s.Mirror] + "    ·    " + SymmetryShapes.All[s.Shape].Name, caption.Text);
         host.Run(TimeSpan.FromSeconds(0.6));
         Assert.Equal(1, card.Opacity, 3);
-        host.Run(TimeSpan.FromSeconds(3.2));
+        host.Run(TimeSpan.FromSeconds(3.6));
         Assert.Equal(0, card.Opacity, 3);
     }
 
