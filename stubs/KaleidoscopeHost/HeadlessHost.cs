@@ -45,7 +45,7 @@ public sealed class HeadlessHost
     /// <summary>Starts the app on the current thread, which becomes the host's UI loop.</summary>
     public void Start()
     {
-        _dispatcher.Bind(this);
+        _dispatcher.Bind();
         SynchronizationContext.SetSynchronizationContext(new LoopContext(_dispatcher));
         DispatcherProvider.SetCurrent(new LoopDispatcherProvider(_dispatcher));
         // Essentials keeps these setters internal; a platform's own build sets them itself.
@@ -176,7 +176,7 @@ public sealed class LoopDispatcher : IDispatcher
     private readonly List<(DateTime Due, Action Action)> _delayed = new();
     private Thread? _thread;
 
-    internal void Bind(HeadlessHost host) => _thread = Thread.CurrentThread;
+    internal void Bind() => _thread = Thread.CurrentThread;
 
     public bool IsDispatchRequired => Thread.CurrentThread != _thread;
 
