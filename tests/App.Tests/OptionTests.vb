@@ -5,7 +5,7 @@ Public Class OptionTests
     Private Shared ReadOnly SJis As Encoding = Encoding.GetEncoding("shift_jis")
 
     ''' <summary>Opens オプション from the menu and runs work inside it; work closes it.</summary>
-    Private Shared Sub InOptions(ByVal work As Action, Optional ByVal makeFolder As Boolean = False)
+    Friend Shared Sub InOptions(ByVal work As Action, Optional ByVal makeFolder As Boolean = False)
         If makeFolder Then
             Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), DialogResult.OK, New Action(Of Form)(Sub(f) work()))
         Else
@@ -194,22 +194,22 @@ Public Class HistoryFileTests
                    Dim folder = Ui.Start()
                    IO.Directory.CreateDirectory("History")
                    Form1.NameBox.Items.AddRange({"佐藤", "ﾃｽﾄ"})
-                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
-                                                                                               オプション.Team_Name3.Text = "青龍"
-                                                                                               オプション.PictureBox2.BackColor = Color.FromArgb(1, 2, 3)
-                                                                                               オプション.Button1.PerformClick()
-                                                                                           End Sub))
-                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
-                                                                                               オプション.TabControl1.SelectedTab = オプション.TabPage2
-                                                                                               Ui.Answer(Sub() オプション.Button_SAVE.PerformClick())
-                                                                                               オプション.Button_CANCEL.PerformClick()
-                                                                                           End Sub))
+                   OptionTests.InOptions(Sub()
+                       オプション.Team_Name3.Text = "青龍"
+                       オプション.PictureBox2.BackColor = Color.FromArgb(1, 2, 3)
+                       オプション.Button1.PerformClick()
+                   End Sub)
+                   OptionTests.InOptions(Sub()
+                       オプション.TabControl1.SelectedTab = オプション.TabPage2
+                       Ui.Answer(Sub() オプション.Button_SAVE.PerformClick())
+                       オプション.Button_CANCEL.PerformClick()
+                   End Sub)
                    IO.File.Delete("Settings.txt")
                    Ui.Start(folder)
-                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
-                                                                                               オプション.History_List.SelectedIndex = 0
-                                                                                               オプション.Button1.PerformClick()
-                                                                                           End Sub))
+                   OptionTests.InOptions(Sub()
+                       オプション.History_List.SelectedIndex = 0
+                       オプション.Button1.PerformClick()
+                   End Sub)
                    Assert.Equal({"ﾃｽﾄ", "佐藤"}, Form1.NameBox.Items.Cast(Of String).ToArray())
                    Assert.Equal("◆：青龍", Form1.Team3.Text)
                    Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), Form1.ListBox2.BackColor.ToArgb())
@@ -222,12 +222,12 @@ Public Class HistoryFileTests
                    Ui.Start()
                    IO.Directory.CreateDirectory("History")
                    IO.File.WriteAllLines("History/History_empty.txt", {"[MEMBER]", "[TEAM]", "[COLOR]"})
-                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
-                                                                                               オプション.History_List.SelectedIndex = 0
-                                                                                               Assert.Empty(Ui.Items(オプション.From_File_History_Member))
-                                                                                               Assert.Equal("チーム１", オプション.Team_Name1.Text)
-                                                                                               オプション.Button1.PerformClick()
-                                                                                           End Sub))
+                   OptionTests.InOptions(Sub()
+                       オプション.History_List.SelectedIndex = 0
+                       Assert.Empty(Ui.Items(オプション.From_File_History_Member))
+                       Assert.Equal("チーム１", オプション.Team_Name1.Text)
+                       オプション.Button1.PerformClick()
+                   End Sub)
                    Assert.Empty(Form1.NameBox.Items)
                    Assert.Equal("▲：チーム１", Form1.Team1.Text)
                End Sub)

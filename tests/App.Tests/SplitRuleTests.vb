@@ -88,9 +88,7 @@ Public Class SplitRuleTests
     <Fact>
     Public Sub Bench_entry_cannot_come_back_past_the_member_limit()
         Ui.Run(Sub()
-                   Dim folder = Ui.NewFolder()
-                   IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "True", "[MEMBER_MAX]", "2"})
-                   Ui.Start(folder)
+                   Ui.StartWithSettings(True, 2)
                    Members(2)
                    Mark(0, Form1.Button2)
                    Form1.NameBox.Text = "M3"

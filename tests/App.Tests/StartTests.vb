@@ -17,9 +17,7 @@ Public Class MainWindowTests
                    Assert.Equal(オプション.ColorDialog2.Color, Form1.ListBox2.BackColor)
                    Assert.Equal("10", Form1.MEMBER_MAX_TMP.Text)
 
-                   Dim folder = Ui.NewFolder()
-                   IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "False", "[MEMBER_MAX]", "12"})
-                   Ui.Start(folder)
+                   Ui.StartWithSettings(False, 12)
                    Assert.Equal("12", Form1.MEMBER_MAX_TMP.Text)
                    Assert.False(Form1.ToolTip_Team_Manual.Active)
                End Sub)
@@ -28,9 +26,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub A2_Register_refuses_empty_duplicate_and_past_the_limit()
         Ui.Run(Sub()
-                   Dim folder = Ui.NewFolder()
-                   IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", "True", "[MEMBER_MAX]", "2"})
-                   Ui.Start(folder)
+                   Ui.StartWithSettings(True, 2)
                    Register("")
                    Assert.Empty(Ui.Items(Form1.MemberList_m))
                    Register("太郎")
@@ -182,11 +178,11 @@ Public Class NameListTests
                    Form1.NameBox.Text = "新人"
                    Form1.Member_Add.PerformClick()
                    Assert.Equal({"新人"}, Form1.NameBox.Items.Cast(Of String).ToArray())
-                   Ui.Answer(Sub() Form1.ToolStripMenuItem1.PerformClick(), New Action(Of Form)(Sub(f)
-                                                                                               オプション.TabControl1.SelectedTab = オプション.TabPage2
-                                                                                               Ui.Answer(Sub() オプション.Button_SAVE.PerformClick())
-                                                                                               オプション.Button_CANCEL.PerformClick()
-                                                                                           End Sub))
+                   OptionTests.InOptions(Sub()
+                       オプション.TabControl1.SelectedTab = オプション.TabPage2
+                       Ui.Answer(Sub() オプション.Button_SAVE.PerformClick())
+                       オプション.Button_CANCEL.PerformClick()
+                   End Sub)
                    Dim lines = IO.File.ReadAllLines("History/History_" & Date.Now.ToString("yyyyMMdd") & ".txt", Text.Encoding.GetEncoding("shift_jis"))
                    Assert.Equal({"[MEMBER]", "新人", "[TEAM]"}, lines.Take(3).ToArray())
                End Sub)

@@ -63,6 +63,13 @@ Public Module Ui
         Return folder
     End Function
 
+    ''' <summary>Start in a new folder whose Settings.txt holds the tooltip flag and the member limit.</summary>
+    Public Sub StartWithSettings(ByVal toolTip As Boolean, ByVal memberMax As Integer)
+        Dim folder = NewFolder()
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "Settings.txt"), {"[TOOL_TIP]", toolTip.ToString(), "[MEMBER_MAX]", memberMax.ToString()})
+        Start(folder)
+    End Sub
+
     ''' <summary>
     ''' Runs act; each modal form that opens meanwhile is recorded in Seen (title, then its text)
     ''' and answered with the next response: a DialogResult that closes it, or an Action(Of Form)
