@@ -55,10 +55,14 @@ public sealed class HeadlessHost
         var mauiApp = MauiProgram.CreateMauiApp();
         var services = new HostServices(mauiApp.Services, new AnimationManager(_ticker));
         var application = (IApplication)mauiApp.Services.GetRequiredService<IApplication>();
+        // The platform's application and window handlers bring the context that animations are found
+        // through; the application has its handler before the window is made, so the first page's
+        // appearing can animate too.
+        var context = new MauiContext(services);
+        application.Handler = new HeadlessHandler(context);
         Window = (Window)application.CreateWindow(null);
         if (_size is Size given) (Window.Width, Window.Height) = (given.Width, given.Height);
-        // The platform's window handler brings the context that animations are found through.
-        ((IElement)Window).Handler = new HeadlessWindowHandler(new MauiContext(services));
+        ((IElement)Window).Handler = new HeadlessHandler(context);
         ((IWindow)Window).Created();
         ((IWindow)Window).Activated();
         ((IWindow)Window).Resumed();
@@ -145,8 +149,8 @@ public sealed class HeadlessHost
     }
 }
 
-/// <summary>The window's handler: no platform view, only the context that a platform gives.</summary>
-internal sealed class HeadlessWindowHandler(IMauiContext context) : IElementHandler
+/// <summary>The application's and the window's handler: no platform view, only the context that a platform gives.</summary>
+internal sealed class HeadlessHandler(IMauiContext context) : IElementHandler
 {
     public object? PlatformView => null;
     public IElement? VirtualView { get; private set; }

@@ -149,9 +149,12 @@ public class HostTests : IDisposable
         var host = Start();
         var caption = Caption(host);
         var card = (Border)caption.Parent;
-        All<Picker>(host.Page).First().SelectedIndex = 2;
+        host.Run(TimeSpan.FromSeconds(0.4));
+        Assert.Equal(1, card.Opacity, 3);
+        int pattern = (Decode(Stored()).Pattern + 1) % PatternCatalog.All.Length;
+        All<Picker>(host.Page).First().SelectedIndex = pattern;
         var s = Decode(Stored());
-        Assert.Equal(PatternCatalog.Get(2).Name + "    ·    " + FieldCatalog.Names[(int)s.Mirror] + "    ·    " + SymmetryShapes.All[s.Shape].Name, caption.Text);
+        Assert.Equal(PatternCatalog.Get(pattern).Name + "    ·    " + FieldCatalog.Names[(int)s.Mirror] + "    ·    " + SymmetryShapes.All[s.Shape].Name, caption.Text);
         host.Run(TimeSpan.FromSeconds(0.6));
         Assert.Equal(1, card.Opacity, 3);
         host.Run(TimeSpan.FromSeconds(3.6));
