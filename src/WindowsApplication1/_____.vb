@@ -386,10 +386,10 @@ Public Class オプション
 
                 End While
 
-                From_File_History_Tmp.SelectedIndex = i
+                If From_File_History_Tmp.Items.Count <> 0 Then From_File_History_Tmp.SelectedIndex = i
 
-                ' Parsing stops at the first blank line, and any lines after it are ignored.
-                While From_File_History_Tmp.SelectedItem <> ""
+                ' Blank lines, such as a blank team name, are read as entries of their section.
+                While From_File_History_Tmp.SelectedIndex <> -1
 
                     Select Case From_File_History_Tmp.SelectedItem
 
@@ -417,7 +417,6 @@ Public Class オプション
                             Else
                                 From_File_History_Tmp.SelectedIndex = i
                             End If
-                        Case ""
                         Case Else
                             Select Case Team_md_flg
 
@@ -446,16 +445,16 @@ Public Class オプション
                 '見つからなかった時の処理
             End If
 
-            ' The [TEAM] section must hold at least four lines. The first four become the team
-            ' names in order, and any extra lines are ignored.
-            If From_File_History_Team.Items.Count <> 0 Then
+            ' A [TEAM] section of fewer than four lines leaves the names as they are. Otherwise the
+            ' first four become the team names in order, and any extra lines are ignored.
+            If From_File_History_Team.Items.Count >= 4 Then
                 Team_Name1.Text = From_File_History_Team.Items(0)
                 Team_Name2.Text = From_File_History_Team.Items(1)
                 Team_Name3.Text = From_File_History_Team.Items(2)
                 Team_Name4.Text = From_File_History_Team.Items(3)
             End If
 
-            If From_File_History_Color.Items.Count <> 0 Then
+            If From_File_History_Color.Items.Count >= 12 Then
                 ' Each colour value must be a whole number from 0 to 255. The text is converted to
                 ' a number when passed as red, green and blue.
                 PictureBox1.BackColor = System.Drawing.Color.FromArgb(From_File_History_Color.Items(0), From_File_History_Color.Items(1), From_File_History_Color.Items(2))
@@ -504,9 +503,9 @@ Public Class オプション
 
             End While
 
-            From_File_History_Tmp.SelectedIndex = i
+            If From_File_History_Tmp.Items.Count <> 0 Then From_File_History_Tmp.SelectedIndex = i
 
-            While From_File_History_Tmp.SelectedItem <> ""
+            While From_File_History_Tmp.SelectedIndex <> -1
 
                 Select Case From_File_History_Tmp.SelectedItem
 
@@ -534,7 +533,6 @@ Public Class オプション
                         Else
                             From_File_History_Tmp.SelectedIndex = i
                         End If
-                    Case ""
                     Case Else
                         Select Case Team_md_flg
 
@@ -562,14 +560,14 @@ Public Class オプション
         Else
             '見つからなかった時の処理
         End If
-        If From_File_History_Team.Items.Count <> 0 Then
+        If From_File_History_Team.Items.Count >= 4 Then
             Team_Name1.Text = From_File_History_Team.Items(0)
             Team_Name2.Text = From_File_History_Team.Items(1)
             Team_Name3.Text = From_File_History_Team.Items(2)
             Team_Name4.Text = From_File_History_Team.Items(3)
         End If
 
-        If From_File_History_Color.Items.Count <> 0 Then
+        If From_File_History_Color.Items.Count >= 12 Then
             PictureBox1.BackColor = System.Drawing.Color.FromArgb(From_File_History_Color.Items(0), From_File_History_Color.Items(1), From_File_History_Color.Items(2))
             PictureBox2.BackColor = System.Drawing.Color.FromArgb(From_File_History_Color.Items(3), From_File_History_Color.Items(4), From_File_History_Color.Items(5))
             PictureBox3.BackColor = System.Drawing.Color.FromArgb(From_File_History_Color.Items(6), From_File_History_Color.Items(7), From_File_History_Color.Items(8))

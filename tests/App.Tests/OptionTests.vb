@@ -102,7 +102,11 @@ Public Class OptionTests
                    Dim folder = Ui.Start()
                    WriteHistory("History_20240101.txt", "[MEMBER]", "甲")
                    IO.File.WriteAllLines("other.txt", Sample, SJis)
+                   IO.File.WriteAllLines("short.txt", {"[TEAM]", "赤組", "白組"}, SJis)
                    InOptions(Sub()
+                                 Ui.Answer(Sub() オプション.Button5.PerformClick(),
+                                           New Action(Of Form)(Sub(dialog) ChooseFile(dialog, IO.Path.Combine(folder, "short.txt"))))
+                                 Assert.Equal("チーム１", オプション.Team_Name1.Text)
                                  Ui.Answer(Sub() オプション.Button5.PerformClick(),
                                            New Action(Of Form)(Sub(dialog) ChooseFile(dialog, IO.Path.Combine(folder, "other.txt"))))
                                  Assert.Equal({"山田", "鈴木"}, Ui.Items(オプション.From_File_History_Member))
@@ -195,6 +199,7 @@ Public Class HistoryFileTests
                    IO.Directory.CreateDirectory("History")
                    Form1.NameBox.Items.AddRange({"佐藤", "ﾃｽﾄ"})
                    OptionTests.InOptions(Sub()
+                       オプション.Team_Name2.Text = ""
                        オプション.Team_Name3.Text = "青龍"
                        オプション.PictureBox2.BackColor = Color.FromArgb(1, 2, 3)
                        オプション.Button1.PerformClick()
@@ -211,19 +216,22 @@ Public Class HistoryFileTests
                        オプション.Button1.PerformClick()
                    End Sub)
                    Assert.Equal({"ﾃｽﾄ", "佐藤"}, Form1.NameBox.Items.Cast(Of String).ToArray())
+                   Assert.Equal("▼：", Form1.Team2.Text)
                    Assert.Equal("◆：青龍", Form1.Team3.Text)
                    Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), Form1.ListBox2.BackColor.ToArgb())
                End Sub)
     End Sub
 
     <Fact>
-    Public Sub A_file_with_empty_sections_loads_without_error()
+    Public Sub An_empty_file_or_empty_sections_load_without_error()
         Ui.Run(Sub()
                    Ui.Start()
                    IO.Directory.CreateDirectory("History")
                    IO.File.WriteAllLines("History/History_empty.txt", {"[MEMBER]", "[TEAM]", "[COLOR]"})
+                   IO.File.WriteAllText("History/History_blank.txt", "")
                    OptionTests.InOptions(Sub()
-                       オプション.History_List.SelectedIndex = 0
+                       オプション.History_List.SelectedItem = "History_blank.txt"
+                       オプション.History_List.SelectedItem = "History_empty.txt"
                        Assert.Empty(Ui.Items(オプション.From_File_History_Member))
                        Assert.Equal("チーム１", オプション.Team_Name1.Text)
                        オプション.Button1.PerformClick()
