@@ -32,7 +32,7 @@ Partial Public Class Form1
         MEMBER_TEAM_Dbl(3) = 0
 
         result = APL_NG
-        For count = 0 To Me.MemberList_m.Items.Count
+        For count = 0 To Me.MemberList_m.Items.Count - 1
             Team.SelectedIndex = count
             Select Case Team.SelectedItem
                 Case Button5.Text
@@ -277,8 +277,14 @@ Partial Public Class Form1
         Const url As String = "http://updates.example/app/team/version.txt"
         Const fileName As String = "./version.txt"
         Dim wc As New System.Net.WebClient()
-        wc.DownloadFile(url, fileName)
-        wc.Dispose()
+        Try
+            wc.DownloadFile(url, fileName)
+        Catch ex As System.Net.WebException
+            MsgBox("バージョン情報を取得できませんでした。", MsgBoxStyle.OkOnly, "通信エラー")
+            Exit Sub
+        Finally
+            wc.Dispose()
+        End Try
 
         Dim objReader As Object = New System.IO.StreamReader("./version.txt", _
         System.Text.Encoding.Default)
@@ -397,8 +403,8 @@ Partial Public Class Form1
         Dim ii As Integer = 0
         Dim i As Integer = 0
         NameBox.BeginUpdate()
-        If NameBox.FindString(NameBox.Text) <> ListBox.NoMatches Then
-            NameBox.Items.RemoveAt(NameBox.FindString(NameBox.Text))  '入力があればそのアイテムを削除する
+        If NameBox.FindStringExact(NameBox.Text) <> ListBox.NoMatches Then
+            NameBox.Items.RemoveAt(NameBox.FindStringExact(NameBox.Text))  '入力があればそのアイテムを削除する
         End If
 
         オプション.To_File_History_Member.Items.Clear()
@@ -465,7 +471,10 @@ Partial Public Class Form1
                 オプション.ListBox_From_Settings.Items.Add(objReader.ReadLine())
             End While
 
-            オプション.ListBox_From_Settings.SelectedIndex = 0 '初期化
+            '< クローズ >
+            objReader.Close()
+
+            If オプション.ListBox_From_Settings.Items.Count <> 0 Then オプション.ListBox_From_Settings.SelectedIndex = 0 '初期化
             While オプション.ListBox_From_Settings.SelectedItem <> ""
 
                 myValue = オプション.ListBox_From_Settings.SelectedItem
@@ -508,9 +517,6 @@ Partial Public Class Form1
                 End Select
 
             End While
-
-            '< クローズ >
-            objReader.Close()
 
             MEMBER_MAX_TMP.Text = オプション.NumericUpDown_Member_Max.Text
             ToolTip_Team_Manual.Active = オプション.CheckBox_Tooltip.Checked

@@ -48,6 +48,9 @@ Public Class MainWindowTests
                    Form1.Button_NameBox_Item_Delete.PerformClick()
                    Assert.Equal({"花子"}, Form1.NameBox.Items.Cast(Of String).ToArray())
                    Assert.Equal("", Form1.NameBox.Text)
+                   Form1.NameBox.Text = "花"
+                   Form1.Button_NameBox_Item_Delete.PerformClick()
+                   Assert.Equal({"花子"}, Form1.NameBox.Items.Cast(Of String).ToArray())
                End Sub)
     End Sub
 

@@ -28,6 +28,11 @@ Public Class UpdateTests
                    Assert.Equal({"最新のバージョンです。|アップデートは不要です。"}, Ui.Seen)
                    Assert.True(Form1.Visible)
                    Assert.False(IO.File.Exists("version.txt"))
+                   IO.File.Delete(VersionFile)
+                   Ui.Seen.Clear()
+                   Ui.Answer(Sub() Form1.最新版にアップデートToolStripMenuItem.PerformClick())
+                   Assert.Equal({"通信エラー|バージョン情報を取得できませんでした。"}, Ui.Seen)
+                   Assert.True(Form1.Visible)
                End Sub)
     End Sub
 
