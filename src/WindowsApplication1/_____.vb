@@ -946,21 +946,25 @@ Public Class オプション
     End Sub
 
     ''' <summary>
-    ''' Restores the names and colours captured in the save buffer at load. The buffer must hold
-    ''' four names and 12 colour values.
+    ''' Restores the names and colours captured in the save buffer at load. The buffer holds four
+    ''' names and 12 colour values, or none where their セーブ box was unchecked at load.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Reset.Click
 
 
-        Team_Name1.Text = To_File_History_Team.Items(0)
-        Team_Name2.Text = To_File_History_Team.Items(1)
-        Team_Name3.Text = To_File_History_Team.Items(2)
-        Team_Name4.Text = To_File_History_Team.Items(3)
+        If To_File_History_Team.Items.Count <> 0 Then
+            Team_Name1.Text = To_File_History_Team.Items(0)
+            Team_Name2.Text = To_File_History_Team.Items(1)
+            Team_Name3.Text = To_File_History_Team.Items(2)
+            Team_Name4.Text = To_File_History_Team.Items(3)
+        End If
 
-        PictureBox1.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(0), To_File_History_Color.Items(1), To_File_History_Color.Items(2))
-        PictureBox2.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(3), To_File_History_Color.Items(4), To_File_History_Color.Items(5))
-        PictureBox3.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(6), To_File_History_Color.Items(7), To_File_History_Color.Items(8))
-        PictureBox4.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(9), To_File_History_Color.Items(10), To_File_History_Color.Items(11))
+        If To_File_History_Color.Items.Count <> 0 Then
+            PictureBox1.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(0), To_File_History_Color.Items(1), To_File_History_Color.Items(2))
+            PictureBox2.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(3), To_File_History_Color.Items(4), To_File_History_Color.Items(5))
+            PictureBox3.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(6), To_File_History_Color.Items(7), To_File_History_Color.Items(8))
+            PictureBox4.BackColor = System.Drawing.Color.FromArgb(To_File_History_Color.Items(9), To_File_History_Color.Items(10), To_File_History_Color.Items(11))
+        End If
 
         ' Unchecking members shows the current roster again.
         CheckBox_Tekiyou_Member.Checked = False

@@ -50,6 +50,14 @@ Public Class OptionTests
                    Assert.Equal("▼：チーム２", Form1.Team2.Text)
                    Assert.Equal(オプション.PictureBox1_Tmp.BackColor.ToArgb(), Form1.ListBox1.BackColor.ToArgb())
                    Assert.NotEqual(Color.Red.ToArgb(), Form1.ListBox1.BackColor.ToArgb())
+                   InOptions(Sub()
+                                 オプション.CheckBox_To_File_Team.Checked = False
+                                 オプション.Button_CANCEL.PerformClick()
+                             End Sub)
+                   InOptions(Sub()
+                                 オプション.Button_Reset.PerformClick()
+                                 オプション.Button_CANCEL.PerformClick()
+                             End Sub)
                End Sub)
     End Sub
 
