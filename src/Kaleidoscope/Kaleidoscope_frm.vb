@@ -38,6 +38,7 @@ Public Class Kaleidoscope_frm
             pb_h = Me.Height - 80
             pb2.Width = pb_w
             pb2.Height = pb_h
+            pb2.Image.Dispose()
             pb2.Image = New Bitmap(pb_w, pb_h, PixelFormat.Format24bppRgb)
 
             Call setImg()
@@ -45,11 +46,14 @@ Public Class Kaleidoscope_frm
 
     End Sub
     Private Sub setImg()
+        If pb2.Image IsNot Nothing Then pb2.Image.Dispose()
         pb2.Image = New Bitmap(pb_w, pb_h, PixelFormat.Format24bppRgb)
         Dim img1 As New Bitmap(pb2.Image)
         Dim g As Graphics = Graphics.FromImage(img1)
 
         g.FillRectangle(Brushes.White, 0, 0, pb_w, pb_h)
+        g.Dispose()
+        pb2.Image.Dispose()
         pb2.Image = img1
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -58,6 +62,8 @@ Public Class Kaleidoscope_frm
         Dim g As Graphics = Graphics.FromImage(img1)
 
         g.FillRectangle(Brushes.White, 0, 0, pb_w, pb_h)
+        g.Dispose()
+        pb2.Image.Dispose()
         pb2.Image = img1
 
     End Sub
@@ -139,6 +145,9 @@ Public Class Kaleidoscope_frm
             g.DrawRectangle(p, CInt(sX), CInt(sY), 3, 3)
         Next
 
+        g.Dispose()
+        p.Dispose()
+        pb2.Image.Dispose()
         pb2.Image = img1
     End Sub
     ''' <summary>
@@ -191,7 +200,7 @@ Public Class Kaleidoscope_frm
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         Dim dia As New SaveFileDialog
-        dia.FileName = Format(Now, "yyyyMMdd_hhmmss") & ".png"
+        dia.FileName = Format(Now, "yyyyMMdd_HHmmss") & ".png"
         If dia.ShowDialog = Windows.Forms.DialogResult.OK Then pb2.Image.Save(dia.FileName, Imaging.ImageFormat.Png)
     End Sub
 

@@ -53,7 +53,9 @@ Public Class DrawingTests
     Public Sub B2_A_drag_stamps_each_point_n_times_around_the_centre()
         Ui.Run(Sub()
                    Dim f = Open()
+                   Dim before = f.pictureBox2.Image
                    Drag(f, New Point(260, 150))
+                   Assert.Throws(Of ArgumentException)(Function() before.Width)
                    Assert.True(Stamped(f, 60, 0, Color.Blue))
                    Assert.True(Stamped(f, -30, 52, Color.Blue))
                    Assert.True(Stamped(f, -30, -52, Color.Blue))
