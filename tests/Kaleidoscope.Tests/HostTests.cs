@@ -176,5 +176,16 @@ public class HostTests : IDisposable
         host.Run(TimeSpan.FromSeconds(0.5));
         Assert.True(host.Frames > frames);
         Assert.InRange(Time(host) - time, 0.0001, 0.5 * 1.65 + 0.06);
+
+        // A stage taken off its page stops painting and the app no longer holds it.
+        var stage = All<KaleidoscopeView>(host.Page).Single();
+        ((Grid)stage.Parent).Children.Remove(stage);
+        host.Stop();
+        host.Resume();
+        frames = host.Frames;
+        host.Run(TimeSpan.FromSeconds(0.5));
+        Assert.Equal(frames, host.Frames);
+        var handlers = (Delegate?)typeof(App).GetField("RunningChanged", BindingFlags.Static | BindingFlags.NonPublic)!.GetValue(null);
+        Assert.DoesNotContain(stage, handlers?.GetInvocationList().Select(d => d.Target) ?? []);
     }
 }

@@ -69,8 +69,15 @@ public sealed class KaleidoscopeView : Grid
         {
             if (!_clock.IsRunning) _clock.Start();
             if (!_software) _watchdog.Start();
+            App.RunningChanged += OnAppRunning;
         };
-        App.RunningChanged += OnAppRunning;
+        // The app's event is static: a view that leaves the page lets go of it and stops drawing, so
+        // it is not kept alive. The page's OnAppearing starts a view that comes back again.
+        Unloaded += (_, _) =>
+        {
+            App.RunningChanged -= OnAppRunning;
+            SetRunning(false);
+        };
     }
 
     public event EventHandler? DoubleTapped;
