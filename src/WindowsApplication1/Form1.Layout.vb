@@ -269,7 +269,7 @@ Partial Public Class Form1
     ''' Copies every entry in NameBox into MemberList_s, replacing what it held. It also raises
     ''' MEMBER_MAX_TMP so it is never below the number of entries; the limit is never lowered here.
     ''' </summary>
-    Private Sub Button10_Click_2(sender As Object, e As EventArgs) Handles Button_Set_NameBox.Click
+    Private Sub Button_Set_NameBox_Click(sender As Object, e As EventArgs) Handles Button_Set_NameBox.Click
         Dim cnt As Integer = 0
         Dim LP As Integer
 
@@ -285,7 +285,7 @@ Partial Public Class Form1
         ' MemberList_m and MemberList_s keep their old contents. The NameBox text is still cleared
         ' and memberlist_m_update still runs.
         If cnt = 0 Then
-            GoTo Button10_Click_Exit
+            GoTo Button_Set_NameBox_Click_Exit
         End If
 
         ' Comparing the label text with an Integer converts the text to a number, so the label
@@ -312,7 +312,7 @@ Partial Public Class Form1
 
         Next
 
-Button10_Click_Exit:
+Button_Set_NameBox_Click_Exit:
         ' Clears the typed text on both paths, after any copy has finished.
         Me.NameBox.Text = ""
 

@@ -50,8 +50,8 @@ Partial Public Class Form1
     End Sub
 #End Region
 
-#Region "[出力バックアップ] Button1_Click"
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Member_Add.Click
+#Region "[出力バックアップ] Member_Add_Click"
+    Private Sub Member_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Member_Add.Click
         Dim t As Integer = 0
         Dim t_max As Integer = MemberList_s.Items.Count
 
@@ -397,7 +397,7 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 
         teamChange(Button1.Text)

@@ -223,7 +223,7 @@ Partial Public Class Form1
         MsgBox("Version " & VERSION, , "バージョン情報")
     End Sub
 
-    Private Sub MemberList_m_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemberList_m.Click
+    Private Sub MemberList_m_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemberList_m.Click
         '一覧の選択状態を解除
         'エラー回避
         Dim idx As Integer
@@ -236,7 +236,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MemberList_bench_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemberList_bench.Click
+    Private Sub MemberList_bench_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemberList_bench.Click
         '一覧の選択状態を解除
         'エラー回避
         Dim idx As Integer
@@ -267,7 +267,7 @@ Partial Public Class Form1
         オプション.NumericUpDown_Member_Max.Minimum = MemberList_m.Items.Count
     End Sub
 
-    Private Sub MyApplication_Shutdown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
 
     End Sub
@@ -356,19 +356,19 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
+    Private Sub ListBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
 
     End Sub
 
-    Private Sub ListBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox2.DoubleClick
+    Private Sub ListBox2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox2.DoubleClick
 
     End Sub
 
-    Private Sub ListBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox3.DoubleClick
+    Private Sub ListBox3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox3.DoubleClick
 
     End Sub
 
-    Private Sub ListBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox4.DoubleClick
+    Private Sub ListBox4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox4.DoubleClick
 
     End Sub
 
@@ -399,7 +399,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_NameBox_Item_Delete.Click
+    Private Sub Button_NameBox_Item_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_NameBox_Item_Delete.Click
         Dim ii As Integer = 0
         Dim i As Integer = 0
         NameBox.BeginUpdate()
@@ -446,7 +446,7 @@ Partial Public Class Form1
         NameBox.EndUpdate()
     End Sub
 
-    Private Sub NameBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NameBox.MouseHover, NameBox.MouseLeave
+    Private Sub NameBox_MouseHover_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NameBox.MouseHover, NameBox.MouseLeave
 
     End Sub
 
@@ -525,7 +525,7 @@ Partial Public Class Form1
     End Sub
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-    Private Sub Button10_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Name_Box_To_Find.Click
+    Private Sub Button_Name_Box_To_Find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Name_Box_To_Find.Click
 
         Dim i As Integer = 0
         Dim max As Integer = 0

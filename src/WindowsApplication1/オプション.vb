@@ -118,7 +118,7 @@ Public Class オプション
     ''' Changes Form1 only until the form closes. Unless something is applied afterwards, Cancel
     ''' undoes this on close.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TEKIYOU.Click          '一時適用ボタンクリック時に呼ばれる
+    Private Sub Button_TEKIYOU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TEKIYOU.Click          '一時適用ボタンクリック時に呼ばれる
 
         ' The team label has the form emblem & "：" & name, for example "▲：チーム１".
         Form1.Team1.Text = Form1.Button5.Text & "：" & Team_Name1.Text
@@ -133,7 +133,7 @@ Public Class オプション
 
     End Sub
 
-    Private Sub MyApplication_Shutdown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed        '画面終了時に呼ばれる 
+    Private Sub Form2_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed        '画面終了時に呼ばれる 
 
         If From_File_Clear_Flg = True Then
             Cancel()
@@ -183,9 +183,9 @@ Public Class オプション
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TEKIYOU_And_CLOSE.Click
+    Private Sub Button_TEKIYOU_And_CLOSE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TEKIYOU_And_CLOSE.Click
 
-        Button4_Click_Sub()
+        Button_TEKIYOU_And_CLOSE_Click_Sub()
 
         Close()
 
@@ -193,7 +193,7 @@ Public Class オプション
 
     End Sub
 
-    Private Sub Button4_Click_Sub()
+    Private Sub Button_TEKIYOU_And_CLOSE_Click_Sub()
 
         ' Redraw is suspended while History_List_Tekiyou moves the selection through every item.
         From_File_History_Member.BeginUpdate()
@@ -577,7 +577,8 @@ Public Class オプション
         If History_List.SelectedIndex <> -1 Then
             Button_File_Rename.Enabled = True
             Button_File_Delete.Enabled = True
-            ' Checking members makes CheckBox1_CheckedChanged show the loaded member list.
+            ' Checking members makes CheckBox_Tekiyou_Member_CheckedChanged show the loaded member
+            ' list.
             CheckBox_Tekiyou_Member.Checked = True
         Else
             Button_File_Rename.Enabled = False
@@ -744,7 +745,7 @@ Public Class オプション
     ''' Both member lists sit at the same position. The loaded list is shown when members will be
     ''' applied, and the current roster is shown otherwise.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Tekiyou_Member.CheckedChanged
+    Private Sub CheckBox_Tekiyou_Member_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Tekiyou_Member.CheckedChanged
 
         If CheckBox_Tekiyou_Member.Checked Then
 
@@ -811,7 +812,7 @@ Public Class オプション
 
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_File_Delete.Click
+    Private Sub Button_File_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_File_Delete.Click
 
         System.IO.File.Delete("./History/" & History_List.SelectedItem)
 
@@ -870,9 +871,10 @@ Public Class オプション
 
     ''' <summary>
     ''' Saves the settings to Form1 and to Settings.txt, applies the selected history parts, then
-    ''' closes. Because Button4_Click_Sub clears From_File_Clear_Flg, the close keeps the changes.
+    ''' closes. Because Button_TEKIYOU_And_CLOSE_Click_Sub clears From_File_Clear_Flg, the close
+    ''' keeps the changes.
     ''' </summary>
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Form1.MEMBER_MAX_TMP.Text = NumericUpDown_Member_Max.Text
         Form1.ToolTip_Team_Manual.Active = CheckBox_Tooltip.Checked
@@ -881,7 +883,7 @@ Public Class オプション
 
         Button_Settings_Click()
 
-        Button4_Click_Sub()
+        Button_TEKIYOU_And_CLOSE_Click_Sub()
 
         Close()
 
@@ -949,7 +951,7 @@ Public Class オプション
     ''' Restores the names and colours captured in the save buffer at load. The buffer holds four
     ''' names and 12 colour values, or none where their セーブ box was unchecked at load.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Reset.Click
+    Private Sub Button_Reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Reset.Click
 
 
         If To_File_History_Team.Items.Count <> 0 Then
