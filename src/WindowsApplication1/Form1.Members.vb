@@ -199,7 +199,7 @@ Partial Public Class Form1
 
             ' 99 marks a slot that holds no member index yet.
             random_num(cnt) = 99
-            random_num_flug(cnt) = 0
+            random_num_flug(cnt) = False
 
         Next
 
@@ -269,19 +269,19 @@ Partial Public Class Form1
                 Case Button5.Text
                     If ListBox1.Items.Count = ComboBox1.Text Then Continue For
                     ListBox1.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i) = 1.0
+                    random_num_flug(i) = True
                 Case Button6.Text
                     If ListBox2.Items.Count = ComboBox2.Text Then Continue For
                     ListBox2.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i) = 1.0
+                    random_num_flug(i) = True
                 Case Button7.Text
                     If ListBox3.Items.Count = ComboBox3.Text Then Continue For
                     ListBox3.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i) = 1.0
+                    random_num_flug(i) = True
                 Case Button8.Text
                     If ListBox4.Items.Count = ComboBox4.Text Then Continue For
                     ListBox4.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i) = 1.0
+                    random_num_flug(i) = True
                 Case Else
             End Select
         Next
@@ -293,9 +293,9 @@ Partial Public Class Form1
                 MemberList_m.SelectedIndex = random_num(i2)
 
                 If ListBox1.Items.Count = ComboBox1.Text Then Exit For
-                If random_num_flug(i2) = 0 Then
+                If random_num_flug(i2) = False Then
                     ListBox1.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i2) = 1.0
+                    random_num_flug(i2) = True
                 End If
             Next
 
@@ -304,9 +304,9 @@ Partial Public Class Form1
 
                 If ListBox2.Items.Count = ComboBox2.Text Then Exit For
 
-                If random_num_flug(i2) = 0 Then
+                If random_num_flug(i2) = False Then
                     ListBox2.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i2) = 1.0
+                    random_num_flug(i2) = True
                 End If
             Next
 
@@ -315,9 +315,9 @@ Partial Public Class Form1
 
                 If ListBox3.Items.Count = ComboBox3.Text Then Exit For
 
-                If random_num_flug(i2) = 0 Then
+                If random_num_flug(i2) = False Then
                     ListBox3.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i2) = 1.0
+                    random_num_flug(i2) = True
                 End If
             Next
 
@@ -325,9 +325,9 @@ Partial Public Class Form1
                 MemberList_m.SelectedIndex = random_num(i2)
 
                 If ListBox4.Items.Count = ComboBox4.Text Then Exit For
-                If random_num_flug(i2) = 0 Then
+                If random_num_flug(i2) = False Then
                     ListBox4.Items.Add(MemberList_m.SelectedItem)
-                    random_num_flug(i2) = 1.0
+                    random_num_flug(i2) = True
                 End If
             Next
         Next

@@ -10,9 +10,6 @@ Public Class オプション
 
     Private file_rename_flg As Boolean                                  'ファイル名変更を行うフラグ
 
-    ''' <summary>
-    ''' MEMBER is 0, the same as the starting value of Team_md_flg in the loaders.
-    ''' </summary>
     Enum Item_Flag
         MEMBER
         TEAM
@@ -213,8 +210,6 @@ Public Class オプション
         Dim file_line_count As Integer
         file_line_count = From_File_History_Member.Items.Count
         Dim i As Integer = 0
-        Dim j As Integer = 0
-        Dim escape_flg As Boolean = False
 
         ' Clearing the flag keeps these changes when the form closes.
         From_File_Clear_Flg = False
@@ -229,9 +224,7 @@ Public Class オプション
                 ' form.
                 From_File_History_Member.SelectedIndex = i
 
-                If escape_flg = False Then
-                    Form1.NameBox.Items.Add(From_File_History_Member.SelectedItem)
-                End If
+                Form1.NameBox.Items.Add(From_File_History_Member.SelectedItem)
 
                 i = i + 1
 
@@ -240,7 +233,6 @@ Public Class オプション
         End If
 
         i = 0
-        j = 0
 
         If CheckBox_Tekiyou_Team.Checked Then
             Form1.Team1.Text = Form1.Button5.Text & "：" & Team_Name1.Text
@@ -349,11 +341,10 @@ Public Class オプション
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
         Dim objOFD As New System.Windows.Forms.OpenFileDialog() '************************** OpenFileDialog変数の準備
-        ' Team_md_flg starts at 0, which equals Item_Flag.MEMBER, so lines before any header are
-        ' read as members.
+        ' Lines before any header are read as members.
         Dim Team_md_flg As Integer
         Dim i As Integer
-        Team_md_flg = 0
+        Team_md_flg = Item_Flag.MEMBER
         i = 0
 
         objOFD.Title = "ファイル選択"
@@ -470,10 +461,9 @@ Public Class オプション
 
     Private Sub History_List_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_List.SelectedIndexChanged, History_List_Tmp.SelectedIndexChanged
 
-        Dim objOFD As New System.Windows.Forms.OpenFileDialog() '************************** OpenFileDialog変数の準備
         Dim Team_md_flg As Integer
         Dim i As Integer
-        Team_md_flg = 0
+        Team_md_flg = Item_Flag.MEMBER
         i = 0
 
         ' This handler also fires while History_List_Update walks History_List_Tmp. History_List
@@ -828,8 +818,6 @@ Public Class オプション
     Private Sub History_List_Update()
 
         Dim filelist() As String = System.IO.Directory.GetFiles("./History", "*", System.IO.SearchOption.AllDirectories)
-
-        Dim filelist_one As String = String.Join(",", filelist)
 
         History_List_Tmp.Items.Clear()
         History_List.Items.Clear()
