@@ -5,7 +5,7 @@ Namespace Kaleidoscope
 Public Class Kaleidoscope_frm
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Kaleidoscope_frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Here Adjust the size appropriately
         pb_w = 400
         pb_h = 300
@@ -31,15 +31,13 @@ Public Class Kaleidoscope_frm
     ''' bStarted stays False until Load ends, so size changes made there are skipped. Margins 30 and
     ''' 80 match Load. A resize starts a new blank canvas.
     ''' </summary>
-    Private Sub Form1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub Kaleidoscope_frm_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
 
         If (bStarted) And (Me.Width >= 100) And (Me.Height >= 100) Then
             pb_w = Me.Width - 30
             pb_h = Me.Height - 80
             pb2.Width = pb_w
             pb2.Height = pb_h
-            pb2.Image.Dispose()
-            pb2.Image = New Bitmap(pb_w, pb_h, PixelFormat.Format24bppRgb)
 
             Call setImg()
         End If
@@ -114,10 +112,10 @@ Public Class Kaleidoscope_frm
 
         Dim p = New Pen(mclr, 3)
 
-        Dim intOx_X As Double = ox2px(e.X)
-        Dim intOy_Y As Double = oy2py(e.Y)
+        Dim dblPx As Double = ox2px(e.X)
+        Dim dblPy As Double = oy2py(e.Y)
 
-        Dim dblR As Double = Math.Sqrt((intOx_X ^ 2) + (intOy_Y ^ 2))
+        Dim dblR As Double = Math.Sqrt((dblPx ^ 2) + (dblPy ^ 2))
         Dim dblTh As Double
 
         If dblR = 0 Then
@@ -125,18 +123,17 @@ Public Class Kaleidoscope_frm
         Else
             ' Acos only gives 0 to 180 degrees, so the sign of y picks the lower or upper half;
             ' Sin below applies the same sign back.
-            dblTh = Math.Acos(intOx_X / dblR) * getHg(intOy_Y)
+            dblTh = Math.Acos(dblPx / dblR) * getHg(dblPy)
         End If
         Dim dblTh_Deg As Double = dblTh * 180 / Math.PI
 
         Dim i As Integer
-        Dim j As Integer = n
 
         ' For n of zero or less the loop runs no times and nothing is drawn.
-        Dim a As Double = 360 / j
+        Dim a As Double = 360 / n
         Dim sX As Double
         Dim sY As Double
-        For i = 0 To j - 1
+        For i = 0 To n - 1
             sX = dblR * Math.Cos((dblTh_Deg + a * i) / 180 * Math.PI)
             sY = dblR * Math.Sin((dblTh_Deg + a * i) / 180 * Math.PI)
 
