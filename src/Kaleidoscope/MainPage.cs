@@ -400,7 +400,7 @@ public class MainPage : ContentPage
         var entry = PatternCatalog.Get(_settings.Pattern);
         _summary.Text = entry.Summary;
         // Shown one-based, so pattern index 0 reads "1 of 20".
-        _count.Text = $"{_settings.Pattern + 1} of {20}";
+        _count.Text = $"{_settings.Pattern + 1} of {PatternCatalog.Count}";
         _speedLabel.Text = "Speed    " + MotionMath.SpeedLabel(_settings.Speed);
         _grainLabel.Text = "Granularity    " + MotionMath.GranularityLabel(_settings.Granularity);
         _glowLabel.Text = "Glow    " + MotionMath.GlowLabel(_settings.Glow);
@@ -436,7 +436,7 @@ public class MainPage : ContentPage
 
     private void StepPattern(int delta)
     {
-        int count = 20;
+        int count = PatternCatalog.Count;
         // Adding count before the second modulo keeps the result non-negative when stepping back
         // from zero: with count 20, Pattern 0 and delta -1 gives (-1 % 20 + 20) % 20 = 19,
         // wrapping to the last pattern.

@@ -16,7 +16,7 @@ public static class KaleidoscopeRandomizer
         int pattern = random.Next(PatternCatalog.Count);
         var info = PatternCatalog.Get(pattern);
         // The two coin flips are independent: the suggested geometry can pair with a random shape.
-        var mirror = (MirrorSystem)(random.NextDouble() < 0.62 ? (int)info.SuggestedField : random.Next(5));
+        var mirror = (MirrorSystem)(random.NextDouble() < 0.62 ? (int)info.SuggestedField : random.Next(FieldCatalog.Count));
         int shape = random.NextDouble() < 0.62 ? info.SuggestedShape : random.Next(SymmetryShapes.All.Length);
         var settings = new KaleidoscopeSettings
         {

@@ -57,10 +57,8 @@ public sealed class KaleidoscopeSettings
     {
         Pattern = Math.Clamp(Pattern, 0, PatternCatalog.Count - 1);
         Shape = Math.Clamp(Shape, 0, SymmetryShapes.All.Length - 1);
-        // The bound 4 must track the MirrorSystem member count. An out-of-range cast value lands
-        // on Tube or PrismField.
-        int mirrorId = Math.Clamp((int)Mirror, 0, 4);
-        Mirror = (MirrorSystem)mirrorId;
+        // An out-of-range cast value lands on Tube or PrismField.
+        Mirror = (MirrorSystem)Math.Clamp((int)Mirror, 0, FieldCatalog.Count - 1);
         Speed = Math.Clamp(Speed, 0f, 1f);
         Granularity = Math.Clamp(Granularity, 0f, 1f);
         Palette = Math.Clamp(Palette, 0, PaletteCatalog.Count - 1);

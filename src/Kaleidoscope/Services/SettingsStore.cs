@@ -12,10 +12,9 @@ public static class SettingsStore
     public static KaleidoscopeSettings Load()
     {
         string blob = Microsoft.Maui.Storage.Preferences.Default.Get<string>(Key, string.Empty);
-        // wroteBack means Resolve produced settings that differ from what is stored, so they are
-        // saved straight back.
-        var settings = SettingsBootstrap.Resolve(blob, Random.Shared, out bool wroteBack);
-        if (wroteBack) Save(settings);
+        // Settings that Resolve created at random are saved straight back.
+        var settings = SettingsBootstrap.Resolve(blob, Random.Shared, out bool created);
+        if (created) Save(settings);
         return settings;
     }
 

@@ -154,19 +154,19 @@ public sealed class KaleidoscopeView : Grid
         if (!_running) return;
         Advance();
         var canvas = e.Surface.Canvas;
-        int sw = e.Info.Width, h = e.Info.Height;
-        if (sw < 2 || h < 2) return;
-        var sw2 = Stopwatch.GetTimestamp();
+        int w = e.Info.Width, h = e.Info.Height;
+        if (w < 2 || h < 2) return;
+        var start = Stopwatch.GetTimestamp();
         if (_softDiv <= 1)
         {
             canvas.Clear(StageColor);
-            KaleidoscopePainter.Draw(canvas, sw, h, Settings, (float)_time, (float)_spin, (float)_hue);
+            KaleidoscopePainter.Draw(canvas, w, h, Settings, (float)_time, (float)_spin, (float)_hue);
         }
         else
         {
             // Each dimension is kept at 2 or more. For example, a 1000x3 surface at div 2 gives a
             // 500x2 backbuffer.
-            int bw = Math.Max(2, sw / _softDiv), bh = Math.Max(2, h / _softDiv);
+            int bw = Math.Max(2, w / _softDiv), bh = Math.Max(2, h / _softDiv);
             // The bitmap is reused across frames and only recreated when its size changes.
             if (_softBitmap is null || _softBitmap.Width != bw || _softBitmap.Height != bh)
             {
@@ -179,9 +179,9 @@ public sealed class KaleidoscopeView : Grid
                 KaleidoscopePainter.Draw(bc, bw, bh, Settings, (float)_time, (float)_spin, (float)_hue);
             }
             using var sp = new SKPaint { IsAntialias = true };
-            canvas.DrawBitmap(_softBitmap, new SKRect(0, 0, sw, h), sp);
+            canvas.DrawBitmap(_softBitmap, new SKRect(0, 0, w, h), sp);
         }
-        var ms = Stopwatch.GetElapsedTime(sw2).TotalMilliseconds;
+        var ms = Stopwatch.GetElapsedTime(start).TotalMilliseconds;
         // This adapts resolution with hysteresis. A frame slower than 34 ms switches to a
         // half-size backbuffer, and a frame under 12 ms goes back to full size. The gap between
         // the two limits stops it flipping back and forth every frame.
